@@ -277,7 +277,7 @@ Public Class OutletRateEditing
         End Try
     End Sub
 
-    <WebMethod()> _
+    <WebMethod(EnableSession:=True)> _
     Public Shared Function LoadAjax(paramData As Dictionary(Of String, String)) As String
         Dim _IndentBLL As New IndentBLL
         Dim ItemDt As New DataTable
