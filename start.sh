@@ -12,6 +12,7 @@ command -v fastcgi-mono-server4 >/dev/null || need="$need mono-fastcgi-server4"
 command -v nginx >/dev/null || need="$need nginx-light"
 command -v llvm-rc >/dev/null || need="$need llvm"
 command -v pg_ctlcluster >/dev/null || need="$need postgresql"
+command -v curl >/dev/null || need="$need curl"
 if [ -n "$need" ]; then
     apt-get update -q
     DEBIAN_FRONTEND=noninteractive apt-get install -y -q $need
