@@ -7,10 +7,7 @@ Public Class SaveTests
     End Sub
 
     Private Shared Function ItemChosen(Optional ByVal query As String = "") As Site
-        Dim page As Site = Site.SignIn("XU", "XHO", query)
-        page.Fields("txtItemDesc") = "Zyloric Tablet"
-        page.Fields("hidItemCode") = "XIT1"
-        page.PostBack("btnItemDetails")
+        Dim page As Site = Site.ItemChosen("XU", query)
         page.Fields("txtReason") = "Supplier revision"
         Return page
     End Function

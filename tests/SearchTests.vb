@@ -33,10 +33,7 @@ Public Class SearchTests
 
     <Fact>
     Public Sub ChoosingAnItemShowsCategoryGroupAndItsBatches()
-        Dim page As Site = Site.SignIn("XU", "XHO")
-        page.Fields("txtItemDesc") = "Zyloric Tablet"
-        page.Fields("hidItemCode") = "XIT1"
-        page.PostBack("btnItemDetails")
+        Dim page As Site = Site.ItemChosen("XU")
         Assert.Equal("Test Category", page.Text("lblCategory"))
         Assert.Equal("Test Group", page.Text("lblGroup"))
         Assert.Equal("ZYL1", page.Text("lblItemCode"))
@@ -56,10 +53,7 @@ Public Class SearchTests
 
     <Fact>
     Public Sub WithoutEditingRightsTheRowsInputsAreDisabled()
-        Dim page As Site = Site.SignIn("XNR", "XHO")
-        page.Fields("txtItemDesc") = "Zyloric Tablet"
-        page.Fields("hidItemCode") = "XIT1"
-        page.PostBack("btnItemDetails")
+        Dim page As Site = Site.ItemChosen("XNR")
         Assert.Contains("disabled", page.Tag("rptRateEditing_ctl01_txtMrp"))
         Assert.Contains("disabled", page.Tag("rptRateEditing_ctl01_txtTax"))
         Assert.Contains("disabled", page.Tag("rptRateEditing_ctl01_txtOriginalMrp"))

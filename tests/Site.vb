@@ -34,6 +34,15 @@ Public Class Site
         Return browser
     End Function
 
+    '---Signed in, the user picks item XIT1 from the search list (its server click)
+    Public Shared Function ItemChosen(ByVal userCode As String, Optional ByVal query As String = "") As Site
+        Dim page As Site = SignIn(userCode, "XHO", query)
+        page.Fields("txtItemDesc") = "Zyloric Tablet"
+        page.Fields("hidItemCode") = "XIT1"
+        page.PostBack("btnItemDetails")
+        Return page
+    End Function
+
     Public Sub Open(ByVal path As String)
         Response = _client.GetAsync(path).Result
         Load()
