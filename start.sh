@@ -31,7 +31,7 @@ if [ "$(psql_su -c "SELECT 1 FROM pg_database WHERE datname = 'stores'")" != 1 ]
 fi
 
 # Site: fastcgi-mono-server4 behind nginx, both on loopback
-mkdir -p run site/App_Data
+mkdir -p run
 [ ! -f run/nginx.pid ] || nginx -p "$PWD/run" -c "$PWD/run/nginx.conf" -s stop 2>/dev/null || true
 pkill -f "fastcgi-mono-server4.exe /applications=/:$PWD/site/" || true
 sleep 1

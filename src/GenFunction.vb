@@ -12,7 +12,7 @@ Namespace Cylaza.Mediware.CAS.Core
         '---Sends a user with no signed-in session to the sign-in page
         Public Sub CheckSession()
             Dim context As HttpContext = HttpContext.Current
-            If context.Session Is Nothing OrElse Len(context.Session("UserCode")) <= 0 Then
+            If Len(context.Session("UserCode")) <= 0 Then
                 context.Response.Redirect(ConfigurationManager.AppSettings("SignInUrl"))
             End If
         End Sub
@@ -25,8 +25,7 @@ Namespace Cylaza.Mediware.CAS.Core
         Public Sub AddToLogFile(ByVal message As String, ByVal ex As Exception, ByVal moduleName As String, ByVal user As String)
             Dim logFile As String = HostingEnvironment.MapPath(ConfigurationManager.AppSettings("LogFile"))
             Directory.CreateDirectory(Path.GetDirectoryName(logFile))
-            File.AppendAllText(logFile, Now.ToString("dd/MM/yyyy HH:mm:ss", CultureInfo.InvariantCulture) & " " & message & " " & moduleName & " " & user & vbLf & _
-                               If(ex Is Nothing, "", ex.ToString() & vbLf))
+            File.AppendAllText(logFile, Now.ToString("dd/MM/yyyy HH:mm:ss", CultureInfo.InvariantCulture) & " " & message & " " & moduleName & " " & user & vbLf & ex.ToString() & vbLf)
         End Sub
 
         Public Function ConvertToDate(ByVal text As String, ByRef result As DateTime, ByVal format As String) As Boolean
