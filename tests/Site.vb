@@ -14,7 +14,7 @@ Public Class Site
     Public Const PagePath As String = "/Indent/OutletRateEditing.aspx"
 
     Private ReadOnly _client As HttpClient
-    Private _action As String = PagePath
+    Private _action As String
     Public Html As String
     Public Response As HttpResponseMessage
     Public Fields As New Dictionary(Of String, String)
@@ -102,13 +102,10 @@ Public Class Site
         Return Regex.Match(Html, "<span id=""" & id & """[^>]*>([^<]*)</span>").Groups(1).Value
     End Function
 
-    Public Shared Function Query(ByVal sql As String, ByVal ParamArray values() As Object) As Object
+    Public Shared Function Query(ByVal sql As String) As Object
         Using con As New NpgsqlConnection("Host=localhost;Port=5432;Database=stores;Username=stores;Password=stores")
             con.Open()
             Using cmd As New NpgsqlCommand(sql, con)
-                For i As Integer = 0 To values.Length - 1
-                    cmd.Parameters.AddWithValue("p" & i, values(i))
-                Next
                 Return cmd.ExecuteScalar()
             End Using
         End Using
