@@ -132,7 +132,7 @@ Public Class OutletRateEditing
                         End If
 
                         If CType(rItem.FindControl("txtExpDate"), HtmlInputText).Value.Trim.Length <= 0 Then
-                            _genFun.RunScript(Me, "ShowError('Warning','Please enter Expiry date of batch No-" & CType(rItem.FindControl("lblBatchNo"), Label).Text & " ')", False)
+                            _genFun.RunScript(Me, "ShowError('Warning','Please enter Expiry date of batch No-" & HttpUtility.JavaScriptStringEncode(CType(rItem.FindControl("lblBatchNo"), Label).Text) & " ')", False)
                             CType(rItem.FindControl("txtExpDate"), HtmlInputText).Focus()
                             Exit Sub
                         End If
@@ -156,25 +156,25 @@ Public Class OutletRateEditing
 
                         If Request("MRPCheck") <> "N" Then
                             If (Double.Parse(MRPVal) < Double.Parse(RateVal)) Then
-                                _genFun.RunScript(Me, "ShowError('Warning','Selling price(Batch No-" & CType(rItem.FindControl("lblBatchNo"), Label).Text & ") should be greater than Purchase rate')", False)
+                                _genFun.RunScript(Me, "ShowError('Warning','Selling price(Batch No-" & HttpUtility.JavaScriptStringEncode(CType(rItem.FindControl("lblBatchNo"), Label).Text) & ") should be greater than Purchase rate')", False)
                                 CType(rItem.FindControl("txtMrp"), HtmlInputText).Focus()
                                 Exit Sub
                             ElseIf (Double.Parse(Originalmrp) > 0 AndAlso (Double.Parse(Originalmrp) < Double.Parse(RateVal))) Then
-                                _genFun.RunScript(Me, "ShowError('Warning',' MRP(Batch No-" & CType(rItem.FindControl("lblBatchNo"), Label).Text & ") should be greater than Purchase rate')", False)
+                                _genFun.RunScript(Me, "ShowError('Warning',' MRP(Batch No-" & HttpUtility.JavaScriptStringEncode(CType(rItem.FindControl("lblBatchNo"), Label).Text) & ") should be greater than Purchase rate')", False)
                                 CType(rItem.FindControl("txtOriginalMrp"), HtmlInputText).Focus()
                                 Exit Sub
                             End If
                         End If
 
                         If Double.Parse(MRPVal) <= 0 Then
-                            _genFun.RunScript(Me, "ShowError('Warning','Selling price(Batch No-" & CType(rItem.FindControl("lblBatchNo"), Label).Text & ") Must be greater than Zero')", False)
+                            _genFun.RunScript(Me, "ShowError('Warning','Selling price(Batch No-" & HttpUtility.JavaScriptStringEncode(CType(rItem.FindControl("lblBatchNo"), Label).Text) & ") Must be greater than Zero')", False)
                             CType(rItem.FindControl("txtMrp"), HtmlInputText).Focus()
                             Exit Sub
                         End If
 
                         If CType(rItem.FindControl("txtTax"), HtmlInputText).Value.Length = 0 Or _
                             CType(rItem.FindControl("hdnTax"), HtmlInputHidden).Value.Length = 0 Then
-                            _genFun.RunScript(Me, "ShowError('Warning','Tax (Batch No-" & CType(rItem.FindControl("lblBatchNo"), Label).Text & ") Cannot be Empty')", False)
+                            _genFun.RunScript(Me, "ShowError('Warning','Tax (Batch No-" & HttpUtility.JavaScriptStringEncode(CType(rItem.FindControl("lblBatchNo"), Label).Text) & ") Cannot be Empty')", False)
                             CType(rItem.FindControl("txtTax"), HtmlInputText).Focus()
                             Exit Sub
                         End If

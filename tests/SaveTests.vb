@@ -57,6 +57,15 @@ Public Class SaveTests
     End Sub
 
     <Fact>
+    Public Sub WarningsCarryTheBatchNumberAsScriptText()
+        Site.Query("UPDATE OUTLET_STOCK SET ITC_BATCHNO = 'X''B1' WHERE ITC_BATCHNO = 'XB1'")
+        Dim page As Site = ItemChosen()
+        page.Fields(Row1 & "txtExpDate") = ""
+        page.PostBack("btSave", inPanel:=True)
+        Assert.Contains("ShowError('Warning','Please enter Expiry date of batch No-X\u0027B1 ')", page.Html)
+    End Sub
+
+    <Fact>
     Public Sub SellingPriceBelowRateIsSavedWithMRPCheckN()
         Dim page As Site = ItemChosen("?MRPCheck=N")
         page.Fields(Row1 & "txtMrp") = "9"
