@@ -187,6 +187,20 @@ Public Class OutletRateEditing
                             End If
                         End If
 
+                        If RightsCount = False Then
+                            '---Without the editing right only the expiry date is taken from the form: the rates, units and tax stay as stored
+                            Dim dtStock As DataTable = _IndentBLL.GetItemStockDetailsByItemCodeForRateEditing(hidItemCode.Value.Trim, CType(Session("IndentOutletCode"), String))
+                            dtStock.PrimaryKey = New DataColumn() {dtStock.Columns("ITC_DOCNO"), dtStock.Columns("ITC_DOCTYPE"), dtStock.Columns("ITC_SLNO")}
+                            Dim StockRow As DataRow = dtStock.Rows.Find(New Object() {CType(rItem.FindControl("hdnDocno"), HtmlInputHidden).Value, _
+                                CType(rItem.FindControl("hdnDocType"), HtmlInputHidden).Value, CType(rItem.FindControl("hdnItemSlno"), HtmlInputHidden).Value})
+                            RateVal = StockRow("ITN_PRATE")
+                            MRPVal = StockRow("ITN_MRP")
+                            Originalmrp = StockRow("ITN_ORIGINALMRP")
+                            CType(rItem.FindControl("ddlRateUnit"), DropDownList).SelectedValue = StockRow("ITC_PURTYPE")
+                            CType(rItem.FindControl("ddlMrpUnit"), DropDownList).SelectedValue = StockRow("ITC_MRPTYPE")
+                            CType(rItem.FindControl("hdnTax"), HtmlInputHidden).Value = StockRow("TX_CODE").ToString
+                        End If
+
                         Dim PrevString As String = ""
                         PrevString = " ( "
                         PrevString += IIf(IsDBNull(CType(rItem.FindControl("lblBatchNo"), Label).Text), "", CType(rItem.FindControl("lblBatchNo"), Label).Text.Trim)

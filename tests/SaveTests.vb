@@ -66,6 +66,20 @@ Public Class SaveTests
     End Sub
 
     <Fact>
+    Public Sub WithoutEditingRightsOnlyTheExpiryDateIsSaved()
+        Dim page As Site = Site.ItemChosen("XNR")
+        page.Fields("txtReason") = "Relabelled"
+        page.Fields(Row1 & "txtExpDate") = "15/03/2028"
+        page.Fields(Row1 & "txtMrp") = "99"
+        page.Fields(Row1 & "ddlMrpUnit") = "N"
+        page.Fields(Row1 & "hdnTax") = "XT12"
+        page.PostBack("btSave")
+        Assert.Contains("Data Saved Successfully", page.Html)
+        Assert.Equal(New DateTime(2028, 3, 15), Stock("ITD_EXPDATE"))
+        Assert.Equal("12.0000 B XT5", Stock("ITN_MRP || ' ' || ITC_MRPTYPE || ' ' || TX_CODE"))
+    End Sub
+
+    <Fact>
     Public Sub SellingPriceBelowRateIsSavedWithMRPCheckN()
         Dim page As Site = ItemChosen("?MRPCheck=N")
         page.Fields(Row1 & "txtMrp") = "9"
