@@ -110,7 +110,7 @@ Public Class OutletRateEditing
                     For rowIndex = 0 To .Items.Count - 1
                         Dim rItem As RepeaterItem = .Items(rowIndex)
                         Dim RateVal As Decimal, MRPVal As Decimal, Expdate As String, PrevExpdate As String = ""
-                        Dim PrevInDate As DateTime
+                        Dim PrevInDate As New DateTime
 
                         If CType(rItem.FindControl("txtMrp"), HtmlInputText).Value.Trim.Length = 0 Then
                             MRPVal = 0
@@ -288,6 +288,7 @@ Public Class OutletRateEditing
         Catch ex As Exception
             Dim _genFun As New GenFunction
             _genFun.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFun.RunScript(Me, "ShowError('Warning','There is an Error')", False)
         End Try
     End Sub
 
@@ -383,7 +384,7 @@ Public Class OutletRateEditing
         If search.Length > 0 Then
             For Each m As Match In Regex.Matches(source, Regex.Escape(search), RegexOptions.IgnoreCase)
                 result.Append(HttpUtility.HtmlEncode(source.Substring(last, m.Index - last)))
-                result.Append("<span style='color:red'>").Append(HttpUtility.HtmlEncode(search)).Append("</span>")
+                result.Append("<span style='color:red'>").Append(HttpUtility.HtmlEncode(m.Value)).Append("</span>")
                 last = m.Index + m.Length
             Next
         End If
