@@ -105,6 +105,12 @@ Public Class OutletRateEditing
         Try
             If txtItemDesc.Value.Length > 0 And hidItemCode.Value.Length > 0 Then
 
+                Dim dtStock As DataTable = Nothing
+                If RightsCount = False Then
+                    dtStock = _IndentBLL.GetItemStockDetailsByItemCodeForRateEditing(hidItemCode.Value.Trim, CType(Session("IndentOutletCode"), String))
+                    dtStock.PrimaryKey = New DataColumn() {dtStock.Columns("ITC_DOCNO"), dtStock.Columns("ITC_DOCTYPE"), dtStock.Columns("ITC_SLNO")}
+                End If
+
                 With rptRateEditing
                     Dim rowIndex As Integer
                     For rowIndex = 0 To .Items.Count - 1
@@ -189,8 +195,6 @@ Public Class OutletRateEditing
 
                         If RightsCount = False Then
                             '---Without the editing right only the expiry date is taken from the form: the rates, units and tax stay as stored
-                            Dim dtStock As DataTable = _IndentBLL.GetItemStockDetailsByItemCodeForRateEditing(hidItemCode.Value.Trim, CType(Session("IndentOutletCode"), String))
-                            dtStock.PrimaryKey = New DataColumn() {dtStock.Columns("ITC_DOCNO"), dtStock.Columns("ITC_DOCTYPE"), dtStock.Columns("ITC_SLNO")}
                             Dim StockRow As DataRow = dtStock.Rows.Find(New Object() {CType(rItem.FindControl("hdnDocno"), HtmlInputHidden).Value, _
                                 CType(rItem.FindControl("hdnDocType"), HtmlInputHidden).Value, CType(rItem.FindControl("hdnItemSlno"), HtmlInputHidden).Value})
                             RateVal = StockRow("ITN_PRATE")
