@@ -268,8 +268,6 @@ Public Class OutletRateEditing
                 End With
 
                 Dim _saveResult = New Object
-
-                _saveResult = New Object()
                 Dim BLL As New IndentBLL
 
                 _saveResult = BLL.SaveRateEditing(_UpdatedValues, hidItemCode.Value.Trim, CType(Session("IndentOutletCode"), String), _
